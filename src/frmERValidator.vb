@@ -88,9 +88,7 @@ Public Class frmERValidator
         schemaReader.XmlResolver = Nothing
         sc.Add(Nothing, schemaReader)
         treader = New XmlTextReader(txtInputFile.Text)
-        treader.XmlResolver = Nothing
         reader = New XmlValidatingReader(treader)
-        reader.XmlResolver = Nothing
         reader.Schemas.Add(sc)
         reader.ValidationType = ValidationType.Schema
 
