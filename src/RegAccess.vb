@@ -4,14 +4,14 @@ Module RegAccess
     Public Function GetKeyValue(ByVal KeyName As String, ByVal SubKeyEntry As String) As String
         Dim rk As RegistryKey = Nothing
         Try
-            rk = Registry.LocalMachine.CreateSubKey(KeyName)
-            ' A missing value returns the "" default. CreateSubKey creates the key if it is
-            ' absent, so even reading can write under HKLM.
+            rk = Registry.LocalMachine.OpenSubKey(KeyName)
+            ' A missing value returns the "" default. OpenSubKey opens the key for reading only,
+            ' and gives Nothing when the key is absent.
             Return rk.GetValue(SubKeyEntry, "").ToString
         Catch ex As NullReferenceException
             Return ""
         Finally
-            ' Runs after either Return. rk is still Nothing when CreateSubKey fails.
+            ' Runs after either Return. rk is Nothing when the key is absent.
             If rk IsNot Nothing Then rk.Close()
         End Try
     End Function

@@ -87,6 +87,7 @@ Public Class frmERValidator
         ' With no resolver, the schema's external references are not fetched.
         schemaReader.XmlResolver = Nothing
         sc.Add(Nothing, schemaReader)
+        schemaReader.Close()
         treader = New XmlTextReader(txtInputFile.Text)
         reader = New XmlValidatingReader(treader)
         reader.Schemas.Add(sc)
@@ -124,6 +125,7 @@ Public Class frmERValidator
         Exit Sub
 ErrCheck:
         Me.Cursor = Cursors.Default
+        If reader IsNot Nothing Then reader.Close()
         FileClose(1)
         MsgBox(Err.Number & " " & Err.Description, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, "norroTor XML Validator - Error")
         Exit Sub

@@ -66,6 +66,12 @@ Public Class ValidatorTests
 
     <Fact>
     Public Sub StartShowsSchemaSavedInRegistry()
+        ' A first start only reads HKLM, where a user without admin rights may not write.
+        Registry.LocalMachine.DeleteSubKeyTree(Key, False)
+        Using form = Open()
+            Assert.Equal("", Find(Of TextBox)(form, "txtSchema").Text)
+            Assert.Null(Registry.LocalMachine.OpenSubKey(Key))
+        End Using
         Registry.LocalMachine.CreateSubKey(Key).SetValue("e-Return Schema", schema)
         Dim title As String = "", schemaShown As String = ""
         Dim timer As New Timer With {.Interval = 100}
@@ -139,6 +145,8 @@ Public Class ValidatorTests
             Assert.Equal({"norroTor XML Validator - Error"}, Validate(form))
             Assert.Equal(Cursors.Default, form.Cursor)
         End Using
+        ' The input is let go, so that it can be mended and saved again.
+        Save(name, "<Return/>")
     End Sub
 
     <Theory>
