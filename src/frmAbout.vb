@@ -46,7 +46,7 @@ Public Class frmAbout
 
     Private Sub frmAbout_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is on, so Escape reaches the form even when a child control has focus.
-        If e.KeyCode = 27 Then ' Escape Key was pressed 
+        If e.KeyCode = Keys.Escape Then
             butOk_Click(sender, New System.EventArgs())
         End If
     End Sub
