@@ -52,8 +52,7 @@ Public Class frmAbout
     End Sub
 
     Private Sub lnklabPeldeDorWeb_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnklabPeldeDorWeb.LinkClicked
-        Dim link As System.Windows.Forms.LinkLabel.Link = e.Link
         ' Open the link location in a Web browser.
-        Process.Start(link.LinkData)
+        Process.Start(e.Link.LinkData)
     End Sub
 End Class

@@ -114,8 +114,7 @@ Public Class frmERValidator
             If ErrorFileName = "" Then
                 MsgBox("Errors Found in XML Return File.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical)
             Else
-                Dim tmpStr As String = "Errors Fount in XML Return File.  Please refer Error log File.  Open Error log File ?"
-                If MsgBox(tmpStr, MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation) = MsgBoxResult.Yes Then
+                If MsgBox("Errors Fount in XML Return File.  Please refer Error log File.  Open Error log File ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation) = MsgBoxResult.Yes Then
                     ' The quotes keep paths with spaces as one argument.
                     Shell("notepad.exe """ & ErrorFileName & """", AppWinStyle.MaximizedFocus)
                 End If
